@@ -26,6 +26,7 @@ Public Class frmMain
             MsgBox("InternetSpeedMonitor already running." & vbCrLf & vbCrLf &
                    "This execution will terminate.", , Me.Text)
             Application.Exit()
+            Return
         End If
         ' The flag is cleared once settings are copied, so the copy happens only once per version.
         If My.Settings.UpgradeSettings Then
@@ -45,13 +46,20 @@ Public Class frmMain
         proc1.StartInfo = psi
         proc1.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
         proc1.StartInfo.CreateNoWindow = True
-        proc1.Start()
+        Try
+            proc1.Start()
+        Catch ex As System.ComponentModel.Win32Exception
+            ' A missing or unstartable speedtest.exe counts as a failed test.
+            Return ""
+        End Try
         Dim myOutput As String
         Using reader As System.IO.StreamReader = proc1.StandardOutput
             ' ReadToEnd returns only when speedtest.exe closes its output, so the whole test runs
             ' inside this call.
             myOutput = reader.ReadToEnd()
         End Using
+        proc1.WaitForExit()
+        proc1.Dispose()
         If myOutput Is Nothing Or myOutput.Length < 1 Then : Return "" : Else : Return myOutput
         End If
     End Function
@@ -84,9 +92,13 @@ Public Class frmMain
             upload = 0
             latency = 0
         Else
-            download = GetDownload(json)
-            upload = GetUpload(json)
-            latency = GetLatency(json)
+            ' Output that is not one JSON object leaves the values at 0.
+            Try
+                download = GetDownload(json)
+                upload = GetUpload(json)
+                latency = GetLatency(json)
+            Catch ex As Newtonsoft.Json.JsonReaderException
+            End Try
             results = Format(Now, "MM/dd HH:mm") & "     D: " & Format(download, "0.00") & "    U: " & Format(upload, "0.00") & "    L: " & Format(latency, "0.00")
             txtJson.Text = json
         End If

@@ -13,10 +13,12 @@ Public Class SpeedTestTests
     End Sub
 
     <Fact>
-    Sub BandwidthShowsInMbpsAndMissingValuesAsZero()
+    Sub BandwidthShowsInMbpsAndMissingOrUnreadableValuesAsZero()
         Using main As frmMain = Start()
             RunSpeedTest(main, "{""download"":{""bandwidth"":12500000},""upload"":{}}")
             Assert.Equal({"100", "0", "0"}, {main.txtDownload.Text, main.txtUpload.Text, main.txtLatency.Text})
+            RunSpeedTest(main, "Error: no servers")
+            Assert.Equal({"0", "0", "0"}, {main.txtDownload.Text, main.txtUpload.Text, main.txtLatency.Text})
         End Using
     End Sub
 
