@@ -1,11 +1,5 @@
 ' Drives the forms as the program joins them: frmMain shown and its timers run by the message loop.
 Module Helpers
-    ReadOnly Property Settings As Global.InternetSpeedMonitor.My.MySettings
-        Get
-            Return Global.InternetSpeedMonitor.My.MySettings.Default
-        End Get
-    End Property
-
     ' The startup tick would wait on its message box while UpgradeSettings is True.
     Function Start() As frmMain
         Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
